@@ -31,7 +31,6 @@ Public Class CopyModeTests
     <Fact>
     Sub EmptySpacePicksNothingAndRightClickEnds()
         Mouse(MouseButtons.Left, -50, -50)
-        Mouse(MouseButtons.Left, -50, -50)
         Assert.Null(CAD.DrawBase)
         Assert.Equal(3, CAD.Document.ModelSpace.Count)
         Dim r = CAD.Document.ModelSpace(0).Rect
