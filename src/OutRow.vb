@@ -1,9 +1,7 @@
 Imports System.ComponentModel
 
 <Serializable()>
-<Editor("System.Drawing.Design.FontEditor, System.Drawing.Design, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a",
-    GetType(System.Drawing.Design.UITypeEditor))>
-<TypeConverter(GetType(System.Drawing.FontConverter))>
+<TypeConverter(GetType(ExpandableObjectConverter))>
 Public Structure OutRow
     Property ZJ$
     Property SL$

@@ -22,4 +22,12 @@ Public Class WanGouEditorTests
         Assert.Equal("a = 1", Shown)
         Assert.Equal("a = 1", Edit("取消"))
     End Sub
+
+    <Fact>
+    Sub TheRowShowsItsOwnPropertiesAndNoFontEditor()
+        Dim row As New OutRow
+        Dim code = System.ComponentModel.TypeDescriptor.GetConverter(row).GetProperties(row)("Text")
+        Assert.IsType(Of WanGouEditor)(code.GetEditor(GetType(System.Drawing.Design.UITypeEditor)))
+        Assert.Null(System.ComponentModel.TypeDescriptor.GetEditor(row, GetType(System.Drawing.Design.UITypeEditor)))
+    End Sub
 End Class
