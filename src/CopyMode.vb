@@ -1,8 +1,5 @@
 Public Class CopyMode
     Inherits Chameleon.TOOL
-    Sub New()
-
-    End Sub
     Dim PtLx As Single = 0
     Dim PtLy As Single = 0
     Public Overrides Sub MouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
