@@ -23,9 +23,7 @@ Public Class CopyMode
         If CAD.DrawBase IsNot Nothing Then
             ' Move takes an offset, so only the change since the last event applies: last X 10,
             ' mouse at 15 moves the copy by 5.
-            Dim x = CAD.MousePoint.X - PtLx
-            Dim y = CAD.MousePoint.Y - PtLy
-            CAD.DrawBase.Move(x, y)
+            CAD.DrawBase.Move(CAD.MousePoint.X - PtLx, CAD.MousePoint.Y - PtLy)
             PtLx = CAD.MousePoint.X
             PtLy = CAD.MousePoint.Y
         End If
